@@ -9,11 +9,11 @@ Imports Microsoft.VisualBasic
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private mZB As Integer 'Klassenweis gültige Variable Diese Variable ist als Eigenschaft der Klasse
-    Private lSeZ As Integer
-    Private lMiZ As Integer
-    Private lStZ As Integer
-    Private lSeZap As Integer
+    Private mZB As Integer = 110 'Klassenweis gültige Variable Diese Variable ist als Eigenschaft der Klasse
+    Private lSeZ As Integer = 95
+    Private lMiZ As Integer = 80
+    Private lStZ As Integer = 55
+    Private lSeZap As Integer = 20
 
     Private STsin As Double
     Private STcos As Double
@@ -36,9 +36,9 @@ Partial Public Class Form1
     Private SEw As Integer
 
 
-    Private bereSTOP As Boolean
-    Private syncSTOP As Boolean
-    Private STARTsync As Boolean
+    Private bereSTOP As Boolean = True
+    Private syncSTOP As Boolean = True
+    Private STARTsync As Boolean = True
     Private TSende As Boolean
     Private AutoTSende As Boolean
     Private INSTende As Boolean
@@ -351,7 +351,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ZeitHolen()
     End Sub
 

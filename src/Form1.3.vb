@@ -8,9 +8,11 @@ Partial Public Class Form1
 
 #Region "Deklarationen"
 #Region "Dim"
-    Dim VirtualScreen As String
+    Dim VirtualScreen As String = SystemInformation.VirtualScreen.ToString
     Dim GroupBoxen As Boolean
     Dim startdatezeit As String
+    Dim in_width As Integer
+    Dim in_height As Integer
 
 #End Region
 #End Region
@@ -59,6 +61,7 @@ Partial Public Class Form1
         sw.WriteLine(" RB9=" & CStr(RadioButton9.Checked))
         sw.WriteLine(" RB10=" & CStr(RadioButton10.Checked))
         sw.WriteLine(" RB11=" & CStr(RadioButton11.Checked))
+        sw.WriteLine(" TS=" & TextBox3.Text)
         sw.WriteLine(" CB1=" & CStr(CheckBox1.Checked))
         sw.WriteLine(" CB2=" & CStr(CheckBox2.Checked))
         sw.WriteLine(" CB3=" & CStr(CheckBox3.Checked))

@@ -104,6 +104,9 @@ Partial Public Class Form1
                             aWert10 = Split(RadioButton11.Text, ":")
                             TextBox3.Text = Trim(aWert10(1))
                         End If
+                    Case "TS"
+                        ' Comes after the RB keys, so a server typed into TextBox3 is kept.
+                        TextBox3.Text = Trim(str_aufteiler(1))
                     Case "CB1"
                         ' With Option Strict Off, the trimmed text is converted to Boolean when it
                         ' is assigned. Text that does not convert throws, and that also ends in
@@ -311,8 +314,10 @@ Partial Public Class Form1
         Catch myException
 
             ' Any failure while reading, such as a missing file, a missing "=" or a value that
-            ' does not convert, stops the reading at that line. The red warning is shown and
-            ' defaultwerte is called.
+            ' does not convert, stops the reading at that line. The file is closed, so that
+            ' closing the program can write it again; the red warning is shown and defaultwerte
+            ' is called.
+            If Reader IsNot Nothing Then Reader.Close()
             Label17.Visible = True
             Label17.BackColor = Color.Red
             Label17.Text = " Einstellungen kontrollieren"

@@ -20,7 +20,7 @@ Partial Public Class Form1
     Friend WithEvents TrackBar1 As System.Windows.Forms.TrackBar
     Friend WithEvents Label18 As System.Windows.Forms.Label
 
-    Private Sub LOGDateiÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LOGDateiÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LOGDateiÖffnenToolStripMenuItem.Click
         Dim myloc As New clsAllg()
         Dim dialog = New OpenFileDialog
         dialog.InitialDirectory = myloc.ApplicationPath()
@@ -47,7 +47,7 @@ Partial Public Class Form1
         CreateTimer3()
         Timer3.Enabled = True
     End Sub
-    Private Sub RadioButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click
 
         Label13.Text = "TS = " & RadioButton1.Text
         ' The radio button text must contain a colon. Only the part between the first and second
@@ -56,61 +56,61 @@ Partial Public Class Form1
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         Label13.Text = "TS = " & RadioButton2.Text
         Dim Lines() As String = Split(RadioButton2.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
         Label13.Text = "TS = " & RadioButton3.Text
         Dim Lines() As String = Split(RadioButton3.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         Label13.Text = "TS = " & RadioButton4.Text
         Dim Lines() As String = Split(RadioButton4.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
         Label13.Text = "TS = " & RadioButton5.Text
         Dim Lines() As String = Split(RadioButton5.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
         Label13.Text = "TS = " & RadioButton6.Text
         Dim Lines() As String = Split(RadioButton6.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.Click
         Label13.Text = "TS = " & RadioButton7.Text
         Dim Lines() As String = Split(RadioButton7.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton8.Click
         Label13.Text = "TS = " & RadioButton8.Text
         Dim Lines() As String = Split(RadioButton8.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton9.Click
         Label13.Text = "TS = " & RadioButton9.Text
         Dim Lines() As String = Split(RadioButton9.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton10.Click
         Label13.Text = "TS = " & RadioButton10.Text
         Dim Lines() As String = Split(RadioButton10.Text, ":")
         TextBox3.Text = Trim(Lines(1))
     End Sub
 
-    Private Sub RadioButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton11.Click
         Label13.Text = "TS = " & RadioButton11.Text
         Dim Lines() As String = Split(RadioButton11.Text, ":")
         TextBox3.Text = Trim(Lines(1))
@@ -206,7 +206,7 @@ Partial Public Class Form1
         myloc.defaultwerte()
     End Sub
 
-    Private Sub CheckBox14_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox14_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox14.CheckedChanged
         If CheckBox14.Checked = True Then
             ' Checking CheckBox14 forces CheckBox7 on. Unchecking it leaves CheckBox7 unchanged.
             CheckBox7.Checked = True
@@ -238,7 +238,7 @@ Partial Public Class Form1
         Dim myForm = New Form3
         myForm.ShowDialog()
     End Sub
-    Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click
         Me.TopMost = False
         Dim myForm = New Form2
         myForm.ShowDialog()
@@ -332,7 +332,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Timer1.Enabled = False
         TSende = True
         bereSTOP = False
@@ -340,7 +340,7 @@ Partial Public Class Form1
         ' Keep them in step with the close handler.
         Me.Close()
     End Sub
-    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Timer1.Enabled = False
         TSende = True
         bereSTOP = False
@@ -352,7 +352,7 @@ Partial Public Class Form1
         bereSTOP = False
         Me.Close()
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Timer1.Enabled = False
         TSende = True
         bereSTOP = False
