@@ -10,14 +10,23 @@ Public Class Programm
         Return Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), name)
     End Function
 
+    ''' <summary>The time server that the last start loaded; Starten then sets 127.0.0.1, the
+    ''' stand-in, so that no sync at a full hour reaches a server that the program names.</summary>
+    Public Shared Geladen As String
+
     ''' <summary>Starts the program, or leaves it running when it is.</summary>
     Public Shared Sub Starten()
         If Thread IsNot Nothing AndAlso Thread.IsAlive Then Return
+        Do While (Now.Minute = 59 AndAlso Now.Second >= 50) OrElse (Now.Minute = 0 AndAlso Now.Second < 2)
+            Threading.Thread.Sleep(500)
+        Loop
         Thread = New Threading.Thread(Sub() TimeServerAtomZeit.My.MyProject.Application.Run(New String() {}))
         Thread.IsBackground = True
         Thread.SetApartmentState(Threading.ApartmentState.STA)
         Thread.Start()
         Form = Warten(Function() Application.OpenForms.OfType(Of Form1).FirstOrDefault(Function(f) f.Visible))
+        Geladen = Ui(Function(f) f.TextBox3.Text)
+        Ui(Sub(f) f.TextBox3.Text = "127.0.0.1")
     End Sub
 
     ''' <summary>Ends the program with a click, as a user would, and waits until it has ended.</summary>

@@ -8,7 +8,7 @@ Public Class ProgrammTests
         Programm.Ui(Sub(f)
                         Assert.Equal(0, f.TabControl1.SelectedIndex)
                         Assert.True(f.RadioButton1.Checked)
-                        Assert.Equal("129.6.15.28", f.TextBox3.Text)
+                        Assert.Equal("129.6.15.28", Programm.Geladen)
                         f.TabControl1.SelectedIndex = 3
                         Assert.True(f.Label17.Visible)
                         Assert.Equal(Color.Red, f.Label17.BackColor)

@@ -70,10 +70,13 @@ Public Class SyncTests
                         f.CheckBox7.Checked = False
                         f.CheckBox14.Checked = True
                     End Sub)
-        Programm.Neustart()
+        Programm.Beenden(Sub(f) f.Button2.PerformClick())
         File.Delete(Programm.Datei("TimeServer.log"))
+        Programm.Starten()
         Programm.Warten(Function() Programm.Ui(Function(f) f.ToolStripStatusLabel3.Text.StartsWith("Synchronisation OK! ")))
         Assert.True(Programm.Ui(Function(f) f.CheckBox7.Checked))
+        ' The first entry of a run carries the version header.
+        Assert.StartsWith(" -------------------------------------------" & vbLf & " - TimeServerAtomZeit Ver. 1.0.0.0 Synchronisation gestartet - " & vbLf & " Synchronisation OK! ", Programm.Log())
         ' 60 s after the sync the program ends itself.
         Programm.Beenden(Sub(f) Return, 75)
         Assert.Contains(" - Automatisch beendet - " & vbLf & " - TimServer.exe beendet - ", Programm.Log())

@@ -21,6 +21,17 @@ Public Class UhrTests
         Return n
     End Function
 
+    ''' <summary>How far the pixels of one colour reach from the dial's centre.</summary>
+    Shared Function Reichweite(ByVal b As Bitmap, ByVal farbe As Color) As Double
+        Dim weite = 0.0
+        For x = 0 To 219
+            For y = 0 To 219
+                If b.GetPixel(x, y).ToArgb() = farbe.ToArgb() Then weite = Math.Max(weite, Math.Sqrt((x - 110) ^ 2 + (y - 110) ^ 2))
+            Next
+        Next
+        Return weite
+    End Function
+
     <Fact>
     Public Sub Uhr_ZeigtJedeSekundeZeitWinkelUndZeiger()
         Programm.Starten()
@@ -47,6 +58,12 @@ Public Class UhrTests
             Next
         Next
         Assert.True(anders > 5, "Die Zeiger bewegen sich nicht")
+        ' From the centre: the hour hand is the shortest, then the minute and the second hand.
+        Programm.Ui(Sub(f) f.ComboBox1.SelectedIndex = 0)
+        nachher = Bild()
+        Assert.InRange(Reichweite(nachher, Color.Red), 40, 65)
+        Assert.InRange(Reichweite(nachher, Color.Black), 66, 90)
+        Assert.InRange(Reichweite(nachher, Color.RoyalBlue), 91, 110)
     End Sub
 
     <Fact>
@@ -145,6 +162,8 @@ Public Class UhrTests
                         f.AusToolStripMenuItem.PerformClick()
                         f.DefaultToolStripMenuItem.PerformClick()
                         Assert.True(f.CheckBox3.Checked And f.EinToolStripMenuItem.Checked And f.GroupBox1.Visible)
+                        Assert.Equal("129.6.15.28", f.TextBox3.Text)
+                        f.TextBox3.Text = "127.0.0.1"
                     End Sub)
         ' Closing writes the file again, so the next start finds no fault.
         Programm.Neustart()
