@@ -425,6 +425,7 @@ Partial Class Form1
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.AllowUserToDeleteRows = False
         Me.DataGridView1.ColumnHeadersVisible = False
+        Me.DataGridView1.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.Black
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn, New System.Windows.Forms.DataGridViewImageColumn})
         Me.DataGridView1.Location = New System.Drawing.Point(78, 95)
         Me.DataGridView1.Name = "DataGridView1"

@@ -1,7 +1,13 @@
-# Sourced by ./start, tests/run and .ci/run: what the program needs on this machine. Mono reads
-# the program's backslash paths, the culture is German, the stand-ins of stubs/ are used
-# (notepad.exe on PATH, the time and web server started on 127.0.0.1, http_proxy pointing at
-# the latter), and an X display with a window manager is started where there is none.
+# Sourced by ./start and tests/run: what the program needs on this machine. The calling script
+# runs again in the network namespace "timeserver", which has loopback only, so the program
+# reaches the stand-ins on 127.0.0.1 and never the time servers whose addresses it names.
+# Mono reads the program's backslash paths, the culture is German, the stand-ins of stubs/ are
+# used (notepad.exe on PATH, the time and web server started on 127.0.0.1, http_proxy pointing
+# at the latter), and an X display with a window manager is started where there is none.
+if [ "$(ip netns identify $$)" != timeserver ]; then
+  ip netns list | grep -qw timeserver || { ip netns add timeserver && ip -n timeserver link set lo up; }
+  exec ip netns exec timeserver bash "$0" "$@"
+fi
 stubs=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 export MONO_IOMAP=all LANG=de_DE.UTF-8 http_proxy=http://127.0.0.1:8013 PATH="$stubs:$PATH"
 if [ -z "$DISPLAY" ]; then
