@@ -27,4 +27,12 @@ Public Class Kopie
         Return Process.Start(info)
     End Function
 
+    ''' <summary>Ends what runs from the copy (faketime's program is a child of its own) and
+    ''' removes it.</summary>
+    Public Shared Sub Beenden(ByVal ordner As String)
+        Process.Start("pkill", "-f " & ordner).WaitForExit()
+        Threading.Thread.Sleep(500)
+        Directory.Delete(ordner, True)
+    End Sub
+
 End Class

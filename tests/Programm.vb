@@ -35,14 +35,19 @@ Public Class Programm
         Assert.True(Thread.Join(sekunden * 1000), "Das Programm endet nicht")
     End Sub
 
-    ''' <summary>Ends a running program with Button2 and starts it again; ini "" deletes
-    ''' TimeServer.ini in between, other text replaces it.</summary>
-    Public Shared Sub Neustart(Optional ByVal ini As String = Nothing)
+    ''' <summary>Ends a running program with Button2.</summary>
+    Public Shared Sub Ende()
         If Thread IsNot Nothing AndAlso Thread.IsAlive Then
             ' A sync disables Button2 until Timer2 enables it again.
             Warten(Function() Ui(Function(f) f.Button2.Enabled))
             Beenden(Sub(f) f.Button2.PerformClick())
         End If
+    End Sub
+
+    ''' <summary>Ends a running program and starts it again; ini "" deletes TimeServer.ini in
+    ''' between, other text replaces it.</summary>
+    Public Shared Sub Neustart(Optional ByVal ini As String = Nothing)
+        Ende()
         If ini IsNot Nothing Then
             File.Delete(Datei("TimeServer.ini"))
             If ini <> "" Then File.WriteAllText(Datei("TimeServer.ini"), ini)
@@ -84,4 +89,14 @@ Public Class Programm
     Public Shared Function Log() As String
         Return File.ReadAllText(Datei("TimeServer.log")).Replace(vbCr, "")
     End Function
+End Class
+
+''' <summary>The tests share the one program; it ends after the last of them.</summary>
+<CollectionDefinition("Programm")>
+Public Class ProgrammSammlung
+    Implements ICollectionFixture(Of ProgrammSammlung), IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Programm.Ende()
+    End Sub
 End Class

@@ -54,7 +54,7 @@ Public Class ProgrammTests
             Assert.Contains(" - 2. Start abgebrochen - ", File.ReadAllText(Path.Combine(ordner, "TimeServer.log")))
             Assert.False(erster.HasExited)
         Finally
-            erster.Kill()
+            Kopie.Beenden(ordner)
         End Try
     End Sub
 

@@ -86,13 +86,13 @@ Public Class SyncTests
     <Fact>
     Public Sub VolleStunde_Synchronisiert()
         Dim ordner = Kopie.Anlegen(" TS=127.0.0.1" & vbCrLf & " CB1=True")
-        Dim prozess = Kopie.Starten(ordner, Today.ToString("yyyy-MM-dd") & " 10:59:56")
+        Kopie.Starten(ordner, Today.ToString("yyyy-MM-dd") & " 10:59:56")
         Try
             Programm.Warten(Function() File.Exists(Path.Combine(ordner, "TimeServer.log")), 30)
             Dim log = File.ReadAllText(Path.Combine(ordner, "TimeServer.log"))
             Assert.Contains(" Synchronisation OK! " & CStr(Today) & " : 11:00:00", log)
         Finally
-            prozess.Kill()
+            Kopie.Beenden(ordner)
         End Try
     End Sub
 
