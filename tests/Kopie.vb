@@ -1,13 +1,13 @@
 ''' <summary>A copy of the program in a folder of its own, started as its own process.</summary>
 Public Class Kopie
 
-    Public Shared Function Anlegen(Optional ByVal ini As String = Nothing) As String
+    Public Shared Function Anlegen(ByVal ini As String) As String
         Dim ordner = Path.Combine(Path.GetTempPath(), "TimeServerAtomZeit-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(ordner)
-        For Each datei In Directory.GetFiles(Path.GetDirectoryName(Programm.Datei("x")))
+        For Each datei In Directory.GetFiles(Programm.Datei(""))
             If Not Path.GetFileName(datei).StartsWith("TimeServer.") Then File.Copy(datei, Path.Combine(ordner, Path.GetFileName(datei)))
         Next
-        If ini IsNot Nothing Then File.WriteAllText(Path.Combine(ordner, "TimeServer.ini"), ini)
+        File.WriteAllText(Path.Combine(ordner, "TimeServer.ini"), ini)
         Return ordner
     End Function
 

@@ -175,7 +175,7 @@ Public Class SyncTests
             Dim dialog = Programm.Dialog(Of Form)(Sub(f) f.LogDateiÖffnenToolStripMenuItem.PerformClick())
             dialog.Invoke(Sub()
                               Assert.Equal("TimeServer LOG öffnen", dialog.Text)
-                              Assert.Equal(Path.GetFileName(Path.GetDirectoryName(Programm.Datei("x"))), dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType().Name = "DirComboBox").Text)
+                              Assert.Equal(Path.GetFileName(Programm.Datei("")), dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType().Name = "DirComboBox").Text)
                               dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = "TimeServer.log"
                               dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
                           End Sub)
