@@ -13,9 +13,9 @@ Partial Public Class Form1
             ' The form stays hidden while the lists and hardware text are filled and is shown
             ' again after the hardware listing.
             Visible = False
-            ' Timer1_Elapsed is raised by System.Timers.Timer on a thread-pool thread, so without
-            ' this line the debugger's cross-thread check would throw when that handler touches
-            ' controls.
+            ' Timer2_Elapsed and Timer3_Elapsed are raised by System.Timers.Timer on thread-pool
+            ' threads, so without this line the debugger's cross-thread check would throw when those
+            ' handlers touch controls.
             Control.CheckForIllegalCrossThreadCalls = False
             Me.WindowState = System.Windows.Forms.FormWindowState.Normal
             Me.StartPosition = FormStartPosition.WindowsDefaultLocation
@@ -388,7 +388,9 @@ Partial Public Class Form1
         Try
             Dim myTimer As New System.Timers.Timer
 
-            ' Ticks every 1000 ms; Timer1_Elapsed runs on a thread-pool thread, not the UI thread.
+            ' Ticks every 1000 ms; Timer1_Elapsed runs on the UI thread, as it draws the clock and
+            ' syncs at full hours, which crashes Mono's Windows Forms from a thread-pool thread.
+            myTimer.SynchronizingObject = Me
             myTimer.Interval = 1000
             myTimer.Enabled = True
             AddHandler myTimer.Elapsed, _
