@@ -19,7 +19,6 @@ Public Class Kopie
         If zeit IsNot Nothing Then
             info.Arguments = """" & zeit & """ bash " & info.Arguments
             info.FileName = "faketime"
-            info.EnvironmentVariables("FAKETIME_DONT_FAKE_MONOTONIC") = "1"
         End If
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
