@@ -21,8 +21,6 @@ Public Class Kopie
             info.FileName = "faketime"
         End If
         info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        info.RedirectStandardError = True
         Return Process.Start(info)
     End Function
 
