@@ -1,6 +1,6 @@
 ''' <summary>
-''' Runs the program in this test process as My.Application starts it: on its own thread, with
-''' the default Form1 as the main form. The tests act on the form through Ui, on that thread.
+''' Runs the program in this test process through its Sub Main: on its own thread, with the
+''' default Form1 as the main form. The tests act on the form through Ui, on that thread.
 ''' </summary>
 Public Class Programm
     Public Shared Form As Form1
@@ -20,7 +20,7 @@ Public Class Programm
         Do While (Now.Minute = 59 AndAlso Now.Second >= 50) OrElse (Now.Minute = 0 AndAlso Now.Second < 2)
             Threading.Thread.Sleep(500)
         Loop
-        Thread = New Threading.Thread(Sub() TimeServerAtomZeit.My.MyProject.Application.Run(New String() {}))
+        Thread = New Threading.Thread(Sub() TimeServerAtomZeit.My.MyApplication.Main(New String() {}))
         Thread.IsBackground = True
         Thread.SetApartmentState(Threading.ApartmentState.STA)
         Thread.Start()

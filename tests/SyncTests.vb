@@ -121,7 +121,13 @@ Public Class SyncTests
         Programm.Starten()
         Dim meldung = Programm.Dialog(Of Form5)(Sub(f) f.AufAktualisierungPrüfenToolStripMenuItem.PerformClick())
         Assert.Equal("Sie haben die neueste Verion 1.0.0.0 von TimeServer", CStr(meldung.Invoke(Function() meldung.Label1.Text)))
-        meldung.Invoke(Sub() meldung.Button1.PerformClick())
+        meldung.Invoke(Sub()
+                           ' The message is drawn too: dark pixels inside the label's border.
+                           Dim bild As New Bitmap(meldung.Label1.Width, meldung.Label1.Height)
+                           meldung.Label1.DrawToBitmap(bild, New Rectangle(Point.Empty, bild.Size))
+                           Assert.Contains(True, From x In Enumerable.Range(3, bild.Width - 6) From y In Enumerable.Range(3, bild.Height - 6) Select bild.GetPixel(x, y).GetBrightness() < 0.5)
+                           meldung.Button1.PerformClick()
+                       End Sub)
         ' A second web stand-in whose data file holds another version.
         Dim datei = Path.GetTempFileName()
         File.WriteAllText(datei, "TimeServer 1.0.0.1")
