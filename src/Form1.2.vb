@@ -129,12 +129,12 @@ Partial Public Class Form1
             If bereSTOP = True And Me.ComboBox1.SelectedIndex <> 3 Then berechnung()
             If bereSTOP = True And Me.ComboBox1.SelectedIndex = 3 Then digital()
 
-            If Me.CheckBox1.Checked = True Or Me.CheckBox2.Checked = True Or Me.CheckBox3.Checked = True Or Me.CheckBox4.Checked = True _
+            If (Me.CheckBox1.Checked = True Or Me.CheckBox2.Checked = True Or Me.CheckBox3.Checked = True Or Me.CheckBox4.Checked = True _
             Or Me.CheckBox5.Checked = True Or Me.CheckBox6.Checked = True Or Me.CheckBox8.Checked = True _
             Or Me.CheckBox9.Checked = True Or Me.CheckBox10.Checked = True Or Me.CheckBox11.Checked = True Or Me.CheckBox12.Checked = True Or Me.CheckBox13.Checked = True Or _
              Me.CheckBox16.Checked = True Or Me.CheckBox17.Checked = True Or Me.CheckBox18.Checked = True Or Me.CheckBox19.Checked = True Or Me.CheckBox20.Checked = True Or _
             Me.CheckBox21.Checked = True Or Me.CheckBox22.Checked = True Or Me.CheckBox23.Checked = True Or Me.CheckBox24.Checked = True Or Me.CheckBox25.Checked = True Or _
-            Me.CheckBox26.Checked = True Or Me.CheckBox27.Checked = True And Me.Button1.Enabled = True Then
+            Me.CheckBox26.Checked = True Or Me.CheckBox27.Checked = True) And Me.Button1.Enabled = True Then
                 ' The hourly match compares text, so it relies on CStr(TimeOfDay) giving a
                 ' zero-padded 24-hour "HH:mm:ss". It fires only if a tick lands inside that exact
                 ' second. Extra ticks in the same second are held back by the syncSTOP gate in
@@ -153,6 +153,9 @@ Partial Public Class Form1
     Private Sub CreateTimer2()
         ' Timer2 Aufruf und Start
         Dim myTimer2 As New System.Timers.Timer()
+        Timer2 = myTimer2
+        ' Timer2_Elapsed changes controls, so it runs on the UI thread.
+        myTimer2.SynchronizingObject = Me
         ' Every 9 seconds the controls are unlocked again and syncSTOP is set. A new sync can
         ' therefore start at most about 9 seconds after the previous one.
         myTimer2.Interval = 9000 '9 Sek
@@ -175,6 +178,9 @@ Partial Public Class Form1
     Private Sub CreateTimer3()
         ' Timer3 Aufruf und Start
         Dim myTimer3 As New System.Timers.Timer()
+        Timer3 = myTimer3
+        ' Timer3_Elapsed closes the form, so it runs on the UI thread.
+        myTimer3.SynchronizingObject = Me
         ' The handler closes the form, so the program ends 60 seconds after this timer is created.
         myTimer3.Interval = 60000                        ' 60 000 Milliseconds = 60 seconds
         myTimer3.Enabled = True

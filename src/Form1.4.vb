@@ -199,11 +199,10 @@ Partial Public Class Form1
                         End If
                     Case "CoBo1"
                         Wert = Trim(str_aufteiler(1))
-                        If Wert <= 0 And Wert >= 3 Then
+                        ' An index outside the four views falls back to the first one.
+                        If Wert < 0 Or Wert > 3 Then
                             ComboBox1.SelectedIndex = 0
                         Else
-                            ' Setting an index beyond the ComboBox items throws
-                            ' ArgumentOutOfRangeException, which is handled by the catch below.
                             ComboBox1.SelectedIndex = Trim(str_aufteiler(1))
 
                         End If

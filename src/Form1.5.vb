@@ -9,9 +9,9 @@ Partial Public Class Form1
     Dim SmileyBitmap As Bitmap
     Dim truenachdemstart As Boolean
 
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer1 As System.Timers.Timer
 
-    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Timers.Timer
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents WinkelanzeigeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

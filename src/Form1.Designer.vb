@@ -50,9 +50,9 @@ Partial Class Form1
         Me.ZeitHolenToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.BeendenToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer1 = New System.Timers.Timer
+        Me.Timer2 = New System.Timers.Timer
+        Me.Timer3 = New System.Timers.Timer
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ImageList2 = New System.Windows.Forms.ImageList(Me.components)
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
@@ -1034,7 +1034,7 @@ Partial Class Form1
     End Sub
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Timers.Timer
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip

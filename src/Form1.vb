@@ -13,9 +13,8 @@ Partial Public Class Form1
             ' The form stays hidden while the lists and hardware text are filled and is shown
             ' again after the hardware listing.
             Visible = False
-            ' Timer2_Elapsed and Timer3_Elapsed are raised by System.Timers.Timer on thread-pool
-            ' threads, so without this line the debugger's cross-thread check would throw when those
-            ' handlers touch controls.
+            ' The debugger's cross-thread check is off. The three timers' handlers run on the UI
+            ' thread all the same, through the timers' SynchronizingObject.
             Control.CheckForIllegalCrossThreadCalls = False
             Me.WindowState = System.Windows.Forms.FormWindowState.Normal
             Me.StartPosition = FormStartPosition.WindowsDefaultLocation
@@ -387,6 +386,8 @@ Partial Public Class Form1
     Private Sub CreateTimer1()
         Try
             Dim myTimer As New System.Timers.Timer
+            ' Kept in Timer1, so that the exit paths stop this timer.
+            Timer1 = myTimer
 
             ' Ticks every 1000 ms; Timer1_Elapsed runs on the UI thread, as it draws the clock and
             ' syncs at full hours, which crashes Mono's Windows Forms from a thread-pool thread.

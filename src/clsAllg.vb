@@ -30,11 +30,13 @@ Public Class clsAllg
         Dim antfarbe As String = Nothing
         Try
             Dim myWebrequest As WebRequest = WebRequest.Create(myLink)
-            Dim myWebResponse As WebResponse = myWebrequest.GetResponse
-            Dim myResponseStream As Stream = myWebResponse.GetResponseStream
-            Dim myStreamreader As New StreamReader(myResponseStream)
-            ' Only the first line is returned. It is Nothing on any failure or an empty response.
-            antfarbe = myStreamreader.ReadLine
+            ' The response, and with it the connection, is closed after reading, on failure too.
+            Using myWebResponse As WebResponse = myWebrequest.GetResponse
+                Dim myResponseStream As Stream = myWebResponse.GetResponseStream
+                Dim myStreamreader As New StreamReader(myResponseStream)
+                ' Only the first line is returned. It is Nothing on any failure or an empty response.
+                antfarbe = myStreamreader.ReadLine
+            End Using
 
         Catch ex As Exception
             antfarbe = Nothing
@@ -49,8 +51,8 @@ Public Class clsAllg
         ' Nothing for a Date is its default value (year 1, midnight). It is returned for every
         ' failure, so callers must test for it.
         Dim myResult As Date = Nothing
+        Dim objTcpClient As New System.Net.Sockets.TcpClient()
         Try
-            Dim objTcpClient As New System.Net.Sockets.TcpClient()
             objTcpClient.Connect(TimeServer, port)
             ' get the networkstream
             Dim objNetStream As NetworkStream = objTcpClient.GetStream
@@ -108,6 +110,9 @@ Public Class clsAllg
             End If
         Catch ex As Exception
 
+        Finally
+            ' A failed connect or read closes the connection too.
+            objTcpClient.Close()
         End Try
         Return myResult
     End Function

@@ -23,6 +23,10 @@ Public Class SyncTests
     <Fact>
     Public Sub ZeitHolen_UeberButtonMenueUndTray()
         Programm.Starten()
+        ' Timer2 unlocks the controls after a sync, on the UI thread.
+        Dim fremd = False
+        Dim pruefen As EventHandler = Sub() fremd = fremd Or Programm.Form.InvokeRequired
+        Programm.Ui(Sub(f) AddHandler f.Button1.EnabledChanged, pruefen)
         Dim uhr = Sync("127.0.0.1", Sub(f) f.Button1.PerformClick())
         Programm.Ui(Sub(f)
                         Assert.StartsWith("Synchronisation OK! ", f.ToolStripStatusLabel3.Text)
@@ -36,6 +40,8 @@ Public Class SyncTests
                     End Sub)
         ' No server answers on 127.0.0.2.
         uhr = Sync("127.0.0.2", Sub(f) f.ZeitHolenToolStripMenuItem.PerformClick())
+        Programm.Ui(Sub(f) RemoveHandler f.Button1.EnabledChanged, pruefen)
+        Assert.False(fremd, "Timer2 ändert die Steuerelemente außerhalb des UI-Threads")
         Assert.Equal("", uhr)
         Dim status = Programm.Ui(Function(f) f.ToolStripStatusLabel3.Text)
         Assert.StartsWith("Synchronisation nOK! ", status)

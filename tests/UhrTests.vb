@@ -58,6 +58,23 @@ Public Class UhrTests
             Next
         Next
         Assert.True(anders > 5, "Die Zeiger bewegen sich nicht")
+        ' Timer1 ticks on the UI thread, and the exit paths stop the clock through it.
+        Dim fremd = False
+        Dim pruefen As EventHandler = Sub() fremd = fremd Or Programm.Form.InvokeRequired
+        Programm.Ui(Sub(f) AddHandler f.Label12.TextChanged, pruefen)
+        sekunde = Programm.Ui(Function(f) f.Label12.Text)
+        Programm.Warten(Function() Programm.Ui(Function(f) f.Label12.Text) <> sekunde, 3)
+        Programm.Ui(Sub(f)
+                        RemoveHandler f.Label12.TextChanged, pruefen
+                        f.Timer1.Enabled = False
+                    End Sub)
+        Assert.False(fremd, "Timer1 ändert die Steuerelemente außerhalb des UI-Threads")
+        Threading.Thread.Sleep(300)
+        sekunde = Programm.Ui(Function(f) f.Label12.Text)
+        Threading.Thread.Sleep(2500)
+        Assert.Equal(sekunde, Programm.Ui(Function(f) f.Label12.Text))
+        Programm.Ui(Sub(f) f.Timer1.Enabled = True)
+        Programm.Warten(Function() Programm.Ui(Function(f) f.Label12.Text) <> sekunde, 3)
         ' From the centre: the hour hand is the shortest, then the minute and the second hand.
         Programm.Ui(Sub(f) f.ComboBox1.SelectedIndex = 0)
         nachher = Bild()
@@ -144,11 +161,10 @@ Public Class UhrTests
         Programm.Neustart(ini:="")
     End Sub
 
-    ''' <summary>A value that doesn't convert, an index past the list, and Ein and Aus both on;
-    ''' the keys around the fault don't count.</summary>
+    ''' <summary>A value that doesn't convert, and Ein and Aus both on; the keys around the fault
+    ''' don't count.</summary>
     <Theory>
     <InlineData(" CB1=vielleicht")>
-    <InlineData(" CoBo1=7")>
     <InlineData(" CoBo1=1" & vbCrLf & " WiEi=True" & vbCrLf & " WiAu=True")>
     Public Sub Einstellungen_FehlerhafteIni_DefaultsUndWarnung(ByVal ini As String)
         Programm.Neustart(ini:=" CB3=False" & vbCrLf & " ImVg=False" & vbCrLf & ini & vbCrLf & " CB4=False")
