@@ -20,7 +20,7 @@ Partial Public Class Form1
     Friend WithEvents TrackBar1 As System.Windows.Forms.TrackBar
     Friend WithEvents Label18 As System.Windows.Forms.Label
 
-    Private Sub LOGDateiÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LOGDateiÖffnenToolStripMenuItem.Click
+    Private Sub LogDateiÖffnenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogDateiÖffnenToolStripMenuItem.Click
         Dim myloc As New clsAllg()
         Dim dialog = New OpenFileDialog
         dialog.InitialDirectory = myloc.ApplicationPath()
