@@ -6,7 +6,7 @@ Imports System.Management
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim SmileyBitmap As Bitmap
+    Dim ZifferblattBitmap As Bitmap
     Dim truenachdemstart As Boolean
 
     Friend WithEvents Timer1 As System.Timers.Timer
@@ -52,68 +52,68 @@ Partial Public Class Form1
         Label13.Text = "TS = " & RadioButton1.Text
         ' The radio button text must contain a colon. Only the part between the first and second
         ' colon is kept, trimmed, so "A : b" gives "b".
-        Dim Lines() As String = Split(RadioButton1.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton1.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         Label13.Text = "TS = " & RadioButton2.Text
-        Dim Lines() As String = Split(RadioButton2.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton2.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
         Label13.Text = "TS = " & RadioButton3.Text
-        Dim Lines() As String = Split(RadioButton3.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton3.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         Label13.Text = "TS = " & RadioButton4.Text
-        Dim Lines() As String = Split(RadioButton4.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton4.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
         Label13.Text = "TS = " & RadioButton5.Text
-        Dim Lines() As String = Split(RadioButton5.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton5.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
         Label13.Text = "TS = " & RadioButton6.Text
-        Dim Lines() As String = Split(RadioButton6.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton6.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.Click
         Label13.Text = "TS = " & RadioButton7.Text
-        Dim Lines() As String = Split(RadioButton7.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton7.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton8.Click
         Label13.Text = "TS = " & RadioButton8.Text
-        Dim Lines() As String = Split(RadioButton8.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton8.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton9.Click
         Label13.Text = "TS = " & RadioButton9.Text
-        Dim Lines() As String = Split(RadioButton9.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton9.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton10.Click
         Label13.Text = "TS = " & RadioButton10.Text
-        Dim Lines() As String = Split(RadioButton10.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton10.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub RadioButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton11.Click
         Label13.Text = "TS = " & RadioButton11.Text
-        Dim Lines() As String = Split(RadioButton11.Text, ":")
-        TextBox3.Text = Trim(Lines(1))
+        Dim TSS() As String = Split(RadioButton11.Text, ":")
+        TextBox3.Text = Trim(TSS(1))
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
@@ -126,22 +126,22 @@ Partial Public Class Form1
         If ComboBox1.SelectedIndex = 0 Then
             Digital_einstellung()
             DataGridView1.Visible = False
-            SmileyBitmap = My.Resources.zifferblatt
-            PictureBox1.Image = SmileyBitmap
+            ZifferblattBitmap = My.Resources.zifferblatt
+            PictureBox1.Image = ZifferblattBitmap
         End If
         If ComboBox1.SelectedIndex = 1 Then
             Digital_einstellung()
             DataGridView1.Visible = False
-            SmileyBitmap = My.Resources.SvA
+            ZifferblattBitmap = My.Resources.SvA
 
-            PictureBox1.Image = SmileyBitmap
+            PictureBox1.Image = ZifferblattBitmap
         End If
         If ComboBox1.SelectedIndex = 2 Then
             DataGridView1.Visible = False
             Digital_einstellung()
-            SmileyBitmap = My.Resources.SvA_fl
+            ZifferblattBitmap = My.Resources.SvA_fl
 
-            PictureBox1.Image = SmileyBitmap
+            PictureBox1.Image = ZifferblattBitmap
         End If
         If ComboBox1.SelectedIndex = 3 Then
             DataGridView1.Visible = True

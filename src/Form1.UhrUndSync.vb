@@ -197,7 +197,7 @@ Partial Public Class Form1
         ' With "dd-MM-yyyy", datum(0) is the two-digit day of the month drawn on the dial face.
         Dim datum() As String = Split(Format(Today, "dd-MM-yyyy"), "-")
         Dim grafic As Graphics = e.Graphics
-        Dim zSek2 As New Pen(Color.Red, 4.0F)
+        Dim zStu As New Pen(Color.Red, 4.0F)
         Dim zMin2 As New Pen(Color.Black, 2.0F)
         Dim zMin2d As New Pen(Color.Gold, 2.0F)
         Dim zSek As New Pen(Color.RoyalBlue, 1.0F)
@@ -230,23 +230,23 @@ Partial Public Class Form1
 
             ' All hands start at (mZB, mZB). Their end points come from berechnung, so the dial
             ' shows the values of the last calculation.
-            Dim lSek As New Point(mZB, mZB)
-            Dim sekPo As New Point(CInt(STx), CInt(STy))
-            grafic.DrawLine(zSek2, lSek, sekPo)
+            Dim lStu As New Point(mZB, mZB)
+            Dim stuPo As New Point(CInt(STx), CInt(STy))
+            grafic.DrawLine(zStu, lStu, stuPo)
 
             Dim lMin As New Point(mZB, mZB)
             Dim minPo As New Point(CInt(MIx), CInt(MIy))
             grafic.DrawLine(zMin2, lMin, minPo)
 
-            Dim lStu As New Point(mZB, mZB)
-            Dim stuPo As New Point(CInt(SEx), CInt(SEy))
-            grafic.DrawLine(zSek, lStu, stuPo)
+            Dim lSek As New Point(mZB, mZB)
+            Dim sekPo As New Point(CInt(SEx), CInt(SEy))
+            grafic.DrawLine(zSek, lSek, sekPo)
 
-            Dim lStu2 As New Point(mZB, mZB)
+            Dim lSek2 As New Point(mZB, mZB)
             ' This line runs from the centre to the point opposite the SE end point, giving the
             ' thick tail of that hand.
-            Dim stuPo2 As New Point(CInt(SExap), CInt(sEyap))
-            grafic.DrawLine(zSekap, lStu2, stuPo2)
+            Dim sekPo2 As New Point(CInt(SExap), CInt(sEyap))
+            grafic.DrawLine(zSekap, lSek2, sekPo2)
             'Zeigeranfang
             grafic.DrawEllipse(ZeigA, 106, 106, 8, 8)
         Catch ex As Exception
@@ -482,8 +482,8 @@ Partial Public Class Form1
     End Sub
 
     Public Sub schreibenTimeserverLOG()
-        Dim Time As New clsAllg
-        Dim location As String = Time.ApplicationPath() & "\"
+        Dim myloc As New clsAllg
+        Dim location As String = myloc.ApplicationPath() & "\"
         ' anlegen der Log-DAT
         Dim logfile As New FileStream(location & "TimeServer.log", FileMode.Append)
         Dim logwriter As New StreamWriter(logfile)

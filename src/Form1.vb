@@ -101,18 +101,18 @@ Partial Public Class Form1
                 Label13.Text = "TS = " & RadioButton11.Text
             End If
             Me.Text = "TimeServerAtomZeit   Ver. " + Application.ProductVersion & "   ZZ9ZZ"
-            ' For any index other than 0, 1 or 2, this code does not assign SmileyBitmap before it
-            ' goes into PictureBox1.
+            ' For any index other than 0, 1 or 2, this code does not assign ZifferblattBitmap before
+            ' it goes into PictureBox1.
             If Me.ComboBox1.SelectedIndex = 0 Then
-                SmileyBitmap = My.Resources.zifferblatt
+                ZifferblattBitmap = My.Resources.zifferblatt
             End If
             If Me.ComboBox1.SelectedIndex = 1 Then
-                SmileyBitmap = My.Resources.SvA
+                ZifferblattBitmap = My.Resources.SvA
             End If
             If Me.ComboBox1.SelectedIndex = 2 Then
-                SmileyBitmap = My.Resources.SvA_fl
+                ZifferblattBitmap = My.Resources.SvA_fl
             End If
-            PictureBox1.Image = SmileyBitmap
+            PictureBox1.Image = ZifferblattBitmap
             ' ImageList1 needs images at indices 0 through 13; a missing index throws and aborts
             ' the rest of Load.
             LogDateiÖffnenToolStripMenuItem.Image = ImageList1.Images(4)

@@ -27,7 +27,7 @@ Public Class clsAllg
 
 
     Public Function InetLink(ByVal myLink As String) As String
-        Dim antfarbe As String = Nothing
+        Dim antwort As String = Nothing
         Try
             Dim myWebrequest As WebRequest = WebRequest.Create(myLink)
             ' The response, and with it the connection, is closed after reading, on failure too.
@@ -35,14 +35,14 @@ Public Class clsAllg
                 Dim myResponseStream As Stream = myWebResponse.GetResponseStream
                 Dim myStreamreader As New StreamReader(myResponseStream)
                 ' Only the first line is returned. It is Nothing on any failure or an empty response.
-                antfarbe = myStreamreader.ReadLine
+                antwort = myStreamreader.ReadLine
             End Using
 
         Catch ex As Exception
-            antfarbe = Nothing
+            antwort = Nothing
         End Try
 
-        Return antfarbe
+        Return antwort
     End Function
 
     Public Function AtomicTime(ByVal TimeServer As String) As Date
@@ -121,9 +121,9 @@ Public Class clsAllg
         With Form1
             .RadioButton1.Checked = True
             If .RadioButton1.Checked Then
-                ' The option text must hold a colon with the place name after it.
-                Dim myOrt() As String = Split(.RadioButton1.Text, ":")
-                .TextBox3.Text = Trim(myOrt(1))
+                ' The option text must hold a colon with the server address after it.
+                Dim TSS() As String = Split(.RadioButton1.Text, ":")
+                .TextBox3.Text = Trim(TSS(1))
             End If
             .RadioButton2.Checked = False
             .RadioButton3.Checked = False
