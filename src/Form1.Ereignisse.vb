@@ -264,14 +264,12 @@ Partial Public Class Form1
         ' 100 and prints nothing for zero digits, so 0 shows "%".
         Dim myProzent As Double = TrackBar1.Value / 100
         Me.Opacity = myProzent
-        Dim myStr As String
-        myStr = Format(myProzent, "###%")
-        Label18.Text = myStr
+        Label18.Text = Format(myProzent, "###%")
     End Sub
     Private Sub Transparenz100ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Transparenz100ToolStripMenuItem.Click
         Me.Opacity = 100
         TrackBar1.Value = 100
-        Label18.Text = (100 & "%").ToString
+        Label18.Text = 100 & "%"
     End Sub
 
     Private Sub InternetIPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InternetIPToolStripMenuItem.Click

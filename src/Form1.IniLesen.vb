@@ -15,10 +15,9 @@ Partial Public Class Form1
         Dim strProgramPath As String
         Dim stemp As String
         Dim Reader As System.IO.StreamReader
-        Dim aWert, aWert1, aWert2, aWert3, aWert4, aWert5, aWert6, aWert7, aWert8, aWert9, aWert10 As String()
+        Dim aWert As String()
         Dim Wert As Integer
         Dim str_aufteiler() As String
-        Dim myException As Exception
 
         strProgramPath = oClsAllg.ApplicationPath() & "\"
 
@@ -47,62 +46,62 @@ Partial Public Class Form1
                     Case "RB2"
                         RadioButton2.Checked = Trim(str_aufteiler(1))
                         If RadioButton2.Checked = True Then
-                            aWert1 = Split(RadioButton2.Text, ":")
-                            TextBox3.Text = Trim(aWert1(1))
+                            aWert = Split(RadioButton2.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB3"
                         RadioButton3.Checked = Trim(str_aufteiler(1))
                         If RadioButton3.Checked = True Then
-                            aWert2 = Split(RadioButton3.Text, ":")
-                            TextBox3.Text = Trim(aWert2(1))
+                            aWert = Split(RadioButton3.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB4"
                         RadioButton4.Checked = Trim(str_aufteiler(1))
                         If RadioButton4.Checked = True Then
-                            aWert3 = Split(RadioButton4.Text, ":")
-                            TextBox3.Text = Trim(aWert3(1))
+                            aWert = Split(RadioButton4.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB5"
                         RadioButton5.Checked = Trim(str_aufteiler(1))
                         If RadioButton5.Checked = True Then
-                            aWert4 = Split(RadioButton5.Text, ":")
-                            TextBox3.Text = Trim(aWert4(1))
+                            aWert = Split(RadioButton5.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB6"
                         RadioButton6.Checked = Trim(str_aufteiler(1))
                         If RadioButton6.Checked = True Then
-                            aWert5 = Split(RadioButton6.Text, ":")
-                            TextBox3.Text = Trim(aWert5(1))
+                            aWert = Split(RadioButton6.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB7"
                         RadioButton7.Checked = Trim(str_aufteiler(1))
                         If RadioButton7.Checked = True Then
-                            aWert6 = Split(RadioButton7.Text, ":")
-                            TextBox3.Text = Trim(aWert6(1))
+                            aWert = Split(RadioButton7.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB8"
                         RadioButton8.Checked = Trim(str_aufteiler(1))
                         If RadioButton8.Checked = True Then
-                            aWert7 = Split(RadioButton8.Text, ":")
-                            TextBox3.Text = Trim(aWert7(1))
+                            aWert = Split(RadioButton8.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB9"
                         RadioButton9.Checked = Trim(str_aufteiler(1))
                         If RadioButton9.Checked = True Then
-                            aWert8 = Split(RadioButton9.Text, ":")
-                            TextBox3.Text = Trim(aWert8(1))
+                            aWert = Split(RadioButton9.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB10"
                         RadioButton10.Checked = Trim(str_aufteiler(1))
                         If RadioButton10.Checked = True Then
-                            aWert9 = Split(RadioButton10.Text, ":")
-                            TextBox3.Text = Trim(aWert9(1))
+                            aWert = Split(RadioButton10.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "RB11"
                         RadioButton11.Checked = Trim(str_aufteiler(1))
                         If RadioButton11.Checked = True Then
-                            aWert10 = Split(RadioButton11.Text, ":")
-                            TextBox3.Text = Trim(aWert10(1))
+                            aWert = Split(RadioButton11.Text, ":")
+                            TextBox3.Text = Trim(aWert(1))
                         End If
                     Case "TS"
                         ' Comes after the RB keys, so a server typed into TextBox3 is kept.
@@ -172,10 +171,10 @@ Partial Public Class Form1
                         If Trim(str_aufteiler(1)) >= 0.2 And Trim(str_aufteiler(1)) <= 1 Then
                             Opacity = Trim(str_aufteiler(1))
                             TrackBar1.Value = Trim(str_aufteiler(1)) * 100
-                            Label18.Text = (Trim(str_aufteiler(1) * 100) & "%").ToString
+                            Label18.Text = Trim(str_aufteiler(1) * 100) & "%"
                         Else
                             Opacity = 100
-                            Label18.Text = (100 & "%").ToString
+                            Label18.Text = 100 & "%"
                             TrackBar1.Value = 100
                         End If
                     Case "ImVg"
@@ -310,7 +309,7 @@ Partial Public Class Form1
 
             Loop Until stemp Is Nothing
             Reader.Close()
-        Catch myException
+        Catch myException As Exception
 
             ' Any failure while reading, such as a missing file, a missing "=" or a value that
             ' does not convert, stops the reading at that line. The file is closed, so that

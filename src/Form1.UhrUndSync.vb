@@ -230,23 +230,20 @@ Partial Public Class Form1
 
             ' All hands start at (mZB, mZB). Their end points come from berechnung, so the dial
             ' shows the values of the last calculation.
-            Dim lStu As New Point(mZB, mZB)
+            Dim mitte As New Point(mZB, mZB)
             Dim stuPo As New Point(CInt(STx), CInt(STy))
-            grafic.DrawLine(zStu, lStu, stuPo)
+            grafic.DrawLine(zStu, mitte, stuPo)
 
-            Dim lMin As New Point(mZB, mZB)
             Dim minPo As New Point(CInt(MIx), CInt(MIy))
-            grafic.DrawLine(zMin2, lMin, minPo)
+            grafic.DrawLine(zMin2, mitte, minPo)
 
-            Dim lSek As New Point(mZB, mZB)
             Dim sekPo As New Point(CInt(SEx), CInt(SEy))
-            grafic.DrawLine(zSek, lSek, sekPo)
+            grafic.DrawLine(zSek, mitte, sekPo)
 
-            Dim lSek2 As New Point(mZB, mZB)
             ' This line runs from the centre to the point opposite the SE end point, giving the
             ' thick tail of that hand.
             Dim sekPo2 As New Point(CInt(SExap), CInt(sEyap))
-            grafic.DrawLine(zSekap, lSek2, sekPo2)
+            grafic.DrawLine(zSekap, mitte, sekPo2)
             'Zeigeranfang
             grafic.DrawEllipse(ZeigA, 106, 106, 8, 8)
         Catch ex As Exception

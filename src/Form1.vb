@@ -347,7 +347,7 @@ Partial Public Class Form1
                 Dim strPrinter As String
                 For Each strPrinter In System.Drawing.Printing.PrinterSettings.InstalledPrinters
 
-                    RichTextBox1.AppendText(strPrinter.ToString() & vbCrLf)
+                    RichTextBox1.AppendText(strPrinter & vbCrLf)
                 Next
             Catch ex As Exception
             End Try

@@ -72,7 +72,7 @@ Public Class clsAllg
                 ' convert to char
                 chrRead = Convert.ToChar(intRead)
                 ' put it in place
-                objMem.Append(chrRead.ToString)
+                objMem.Append(chrRead)
                 ' done if char was cr...
             Loop Until intRead = 13
             ' close the tcp connection
@@ -163,7 +163,7 @@ Public Class clsAllg
             .CheckBox26.Checked = True
             .CheckBox27.Checked = True
             .Opacity = 100
-            .Label18.Text = (CStr(100) & "%").ToString
+            .Label18.Text = 100 & "%"
             ' The track bar and the label are kept at the same 100 value.
             .TrackBar1.Value = 100
             .TopMost = True
